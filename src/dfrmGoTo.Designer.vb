@@ -1,0 +1,144 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class dfrmGoTo
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
+        Me.OK_Button = New System.Windows.Forms.Button()
+        Me.Cancel_Button = New System.Windows.Forms.Button()
+        Me.lblColumn = New System.Windows.Forms.Label()
+        Me.lblRow = New System.Windows.Forms.Label()
+        Me.txtColumn = New System.Windows.Forms.TextBox()
+        Me.txtRow = New System.Windows.Forms.TextBox()
+        Me.lblMessages = New System.Windows.Forms.Label()
+        Me.TableLayoutPanel1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'TableLayoutPanel1
+        '
+        Me.TableLayoutPanel1.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.TableLayoutPanel1.ColumnCount = 2
+        Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.TableLayoutPanel1.Controls.Add(Me.OK_Button, 0, 0)
+        Me.TableLayoutPanel1.Controls.Add(Me.Cancel_Button, 1, 0)
+        Me.TableLayoutPanel1.Location = New System.Drawing.Point(277, 274)
+        Me.TableLayoutPanel1.Name = "TableLayoutPanel1"
+        Me.TableLayoutPanel1.RowCount = 1
+        Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
+        Me.TableLayoutPanel1.Size = New System.Drawing.Size(146, 29)
+        Me.TableLayoutPanel1.TabIndex = 0
+        '
+        'OK_Button
+        '
+        Me.OK_Button.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.OK_Button.Location = New System.Drawing.Point(3, 3)
+        Me.OK_Button.Name = "OK_Button"
+        Me.OK_Button.Size = New System.Drawing.Size(67, 23)
+        Me.OK_Button.TabIndex = 0
+        Me.OK_Button.Text = "OK"
+        '
+        'Cancel_Button
+        '
+        Me.Cancel_Button.Anchor = System.Windows.Forms.AnchorStyles.None
+        Me.Cancel_Button.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.Cancel_Button.Location = New System.Drawing.Point(76, 3)
+        Me.Cancel_Button.Name = "Cancel_Button"
+        Me.Cancel_Button.Size = New System.Drawing.Size(67, 23)
+        Me.Cancel_Button.TabIndex = 1
+        Me.Cancel_Button.Text = "Cancel"
+        '
+        'lblColumn
+        '
+        Me.lblColumn.AutoSize = True
+        Me.lblColumn.Location = New System.Drawing.Point(27, 60)
+        Me.lblColumn.Name = "lblColumn"
+        Me.lblColumn.Size = New System.Drawing.Size(45, 13)
+        Me.lblColumn.TabIndex = 1
+        Me.lblColumn.Text = "Column:"
+        '
+        'lblRow
+        '
+        Me.lblRow.AutoSize = True
+        Me.lblRow.Location = New System.Drawing.Point(30, 100)
+        Me.lblRow.Name = "lblRow"
+        Me.lblRow.Size = New System.Drawing.Size(32, 13)
+        Me.lblRow.TabIndex = 2
+        Me.lblRow.Text = "Row:"
+        '
+        'txtColumn
+        '
+        Me.txtColumn.Location = New System.Drawing.Point(143, 53)
+        Me.txtColumn.Name = "txtColumn"
+        Me.txtColumn.Size = New System.Drawing.Size(100, 20)
+        Me.txtColumn.TabIndex = 3
+        '
+        'txtRow
+        '
+        Me.txtRow.Location = New System.Drawing.Point(143, 93)
+        Me.txtRow.Name = "txtRow"
+        Me.txtRow.Size = New System.Drawing.Size(100, 20)
+        Me.txtRow.TabIndex = 4
+        '
+        'lblMessages
+        '
+        Me.lblMessages.ForeColor = System.Drawing.Color.Red
+        Me.lblMessages.Location = New System.Drawing.Point(33, 140)
+        Me.lblMessages.Name = "lblMessages"
+        Me.lblMessages.Size = New System.Drawing.Size(387, 107)
+        Me.lblMessages.TabIndex = 5
+        '
+        'dfrmGoTo
+        '
+        Me.AcceptButton = Me.OK_Button
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.CancelButton = Me.Cancel_Button
+        Me.ClientSize = New System.Drawing.Size(435, 315)
+        Me.Controls.Add(Me.lblMessages)
+        Me.Controls.Add(Me.txtRow)
+        Me.Controls.Add(Me.txtColumn)
+        Me.Controls.Add(Me.lblRow)
+        Me.Controls.Add(Me.lblColumn)
+        Me.Controls.Add(Me.TableLayoutPanel1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "dfrmGoTo"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = "Go To"
+        Me.TableLayoutPanel1.ResumeLayout(False)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents OK_Button As System.Windows.Forms.Button
+    Friend WithEvents Cancel_Button As System.Windows.Forms.Button
+    Friend WithEvents lblColumn As System.Windows.Forms.Label
+    Friend WithEvents lblRow As System.Windows.Forms.Label
+    Friend WithEvents txtColumn As System.Windows.Forms.TextBox
+    Friend WithEvents txtRow As System.Windows.Forms.TextBox
+    Friend WithEvents lblMessages As System.Windows.Forms.Label
+
+End Class

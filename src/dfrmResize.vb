@@ -1,0 +1,123 @@
+Partial Public Class dfrmResize
+
+    ''' <summary>
+    ''' On any failure the dialog stays open so the user can correct entries and press OK again.
+    ''' </summary>
+    Private Sub OK_Button_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+        If ValidateEntries() Then
+            If CreateMap() Then
+                ' Set before closing so the caller sees OK only after the map was built.
+                Me.DialogResult = System.Windows.Forms.DialogResult.OK
+                Me.Close()
+            Else
+                lblMessages.Text = "Create Map Failed!!!"
+            End If
+        End If
+    End Sub
+
+    Private Sub Cancel_Button_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
+        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.Close()
+    End Sub
+
+    Private Sub dfrmResize_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Start from the current map size with the old origin at 0,0.
+        txtColumns.Text = frmEditor.mMap.Cols
+        txtRows.Text = frmEditor.mMap.Rows
+        txtOrgCol.Text = 0
+        txtOrgRow.Text = 0
+
+    End Sub
+    Private Function ValidateEntries() As Boolean
+        Try
+            ' Set first so an exception caught below still returns False. For example, "1.5" or
+            ' "99999999999" pass IsNumeric but make Convert.ToInt32 throw.
+            ValidateEntries = False
+            Dim isValid As Boolean = True
+            Dim Sentry As String
+            Dim ReCols As Integer
+            Dim ReRows As Integer
+            Dim OrgCol As Integer
+            Dim OrgRow As Integer
+            Dim intValue As Int32
+            Dim errString As String
+
+            ' Every field is checked even after one fails, so all problems are listed together.
+            errString = ""
+
+            Sentry = txtColumns.Text
+            ' Reset to black first so a field corrected since the last try loses its red mark.
+            txtColumns.ForeColor = Color.Black
+            If IsNumeric(Sentry) Then
+                intValue = Convert.ToInt32(Sentry)
+                ReCols = intValue
+                If intValue < 1 Or intValue > 10000 Then
+                    errString &= "Resize Column entry is out of range, please re-enter." & vbCrLf
+                    txtColumns.ForeColor = Color.Red
+                    isValid = False
+                End If
+
+            Else
+                errString &= "Resize Column entry is not numeric." & vbCrLf
+                txtColumns.ForeColor = Color.Red
+                isValid = False
+            End If
+
+            Sentry = txtRows.Text
+            txtRows.ForeColor = Color.Black
+            If IsNumeric(Sentry) Then
+                intValue = Convert.ToInt32(Sentry)
+                ReRows = intValue
+                If intValue < 1 Or intValue > 10000 Then
+                    errString &= "Resize Row entry is out of range, please re-enter." & vbCrLf
+                    txtRows.ForeColor = Color.Red
+                    isValid = False
+                End If
+
+            Else
+                errString &= "Resize Row entry is not numeric." & vbCrLf
+                txtRows.ForeColor = Color.Red
+                isValid = False
+            End If
+
+            Sentry = txtOrgCol.Text
+            txtOrgCol.ForeColor = Color.Black
+            If IsNumeric(Sentry) Then
+                OrgCol = Convert.ToInt32(Sentry)
+                If OrgCol < -1000 Or OrgCol > 10000 Then
+                    errString &= "Origin Column entry is out of range, please re-enter." & vbCrLf
+                    txtOrgCol.ForeColor = Color.Red
+                    isValid = False
+                End If
+
+            Else
+                errString &= "Origin Column entry is not numeric." & vbCrLf
+                txtOrgCol.ForeColor = Color.Red
+                isValid = False
+            End If
+
+            Sentry = txtOrgRow.Text
+            txtOrgRow.ForeColor = Color.Black
+            If IsNumeric(Sentry) Then
+                OrgRow = Convert.ToInt32(Sentry)
+                If OrgRow < -1000 Or OrgRow > 1000 Then
+                    errString &= "Origin Row entry is out of range, please re-enter." & vbCrLf
+                    txtOrgRow.ForeColor = Color.Red
+                    isValid = False
+                End If
+
+            Else
+                errString &= "Origin Row entry is not numeric." & vbCrLf
+                txtOrgRow.ForeColor = Color.Red
+                isValid = False
+            End If
+
+            ' When all entries pass this is empty, which clears earlier messages.
+            lblMessages.Text = errString
+            ValidateEntries = isValid
+        Catch ex As Exception
+            MsgBox("Resize Validation Failed: " & ex.Message, , "dfrmResize")
+        End Try
+    End Function
+
+End Class

@@ -1,0 +1,29 @@
+Imports System.Reflection
+
+Partial Public NotInheritable Class frmAbout
+
+    Private Sub frmAbout_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Set the title of the form.
+        Dim applicationTitle As String
+        ' Title comes from assembly attributes; when it is empty, the assembly name stands in.
+        If My.Application.Info.Title <> "" Then
+            applicationTitle = My.Application.Info.Title
+        Else
+            applicationTitle = System.IO.Path.GetFileNameWithoutExtension(My.Application.Info.AssemblyName)
+        End If
+        Me.Text = String.Format("About {0}", applicationTitle)
+        ' Initialize all of the text displayed on the About Box.
+        Me.LabelProductName.Text = My.Application.Info.ProductName
+        ' Shows the full four-part assembly version.
+        Me.LabelVersion.Text = String.Format("Version {0}", My.Application.Info.Version.ToString)
+        Me.LabelCopyright.Text = My.Application.Info.Copyright
+        Me.LabelCompanyName.Text = My.Application.Info.CompanyName
+        Me.TextBoxDescription.Text = My.Application.Info.Description
+    End Sub
+
+    Private Sub OKButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OKButton.Click
+        ' OKButton is also the CancelButton, so Esc closes the box the same way.
+        Me.Close()
+    End Sub
+
+End Class
