@@ -1093,6 +1093,51 @@ Public Class clsMap
     End Sub
 
     ''' <summary>
+    ''' Draws the selected hex twice its map size in the myHex view, with the code that DrawHex
+    ''' gives for the display mode, and writes its column, row, terrain and height into
+    ''' lblHexInfo. When frmEditor.bInitializeEditData is set, the edit controls are loaded from
+    ''' the hex as well. With no valid map nothing is drawn or changed.
+    ''' </summary>
+    Public Sub DisplayHexInfo()
+        Dim sText As String = ""
+        Dim sFeature As String
+        Dim iCode As Integer
+
+        If Not mValidMap Then Exit Sub
+
+        frmEditor.TVScr.Action_Begin2D()
+        DrawHex(mColSel, mRowSel, sText, 37, 28, 109, 88)
+        frmEditor.TVScr.Draw_Texture(frmEditor.TVG.GetTex("Hex"), 37, 28, 109, 88)
+        frmEditor.TVScr.Action_End2D()
+        If sText <> "" Then
+            frmEditor.TVTxt.Action_BeginText(False)
+            frmEditor.TVTxt.NormalFont_DrawText(sText, 57, 40, frmEditor.TVG.RGBA(1, 0, 0, 1), frmEditor.iFont1)
+            frmEditor.TVTxt.Action_EndText()
+        End If
+
+        frmEditor.lblHexInfo.Text = "Col: " & mColSel.ToString() & "  Row: " & mRowSel.ToString() & vbCrLf & _
+            "Terrain: " & SelectedTerrain.ToString() & "  Height: " & SelectedHeight.ToString()
+
+        If frmEditor.bInitializeEditData Then
+            ' Terrain codes 1 Clear to 9 Blocking are list indexes 0 to 8.
+            frmEditor.lbTerrain.SelectedIndex = SelectedTerrain - 1
+            frmEditor.nudHeight.Value = SelectedHeight
+            ' cbHex names a way (index 0 to 3), a hexside in iSide1 (4 to 7) or one in iSide2.
+            sFeature = frmEditor.cbHex.Text
+            Select Case frmEditor.cbHex.SelectedIndex
+                Case 0 To 3
+                    iCode = SelectedWays(sFeature, mColSel, mRowSel)
+                Case 4 To 7
+                    iCode = SelectedSide1(sFeature, mColSel, mRowSel)
+                Case Else
+                    iCode = SelectedSide2(sFeature, mColSel, mRowSel)
+            End Select
+            DisplaySideSelections(iCode)
+            frmEditor.bInitializeEditData = False
+        End If
+    End Sub
+
+    ''' <summary>
     ''' All six boxes are cleared first so sides missing from the new code do not stay checked.
     ''' chkSide0 to chkSide5 follow bit values 1 to 32 in order.
     ''' </summary>

@@ -120,4 +120,42 @@ Partial Public Class dfrmResize
         End Try
     End Function
 
+    ''' <summary>
+    ''' Builds the map at the new size and puts each old hex (c, r) at (c + origin column, r +
+    ''' origin row). Old hexes that fall outside are dropped and the new ones stay empty; the
+    ''' header values are kept. Any exception is shown in a message box and returns False.
+    ''' </summary>
+    Private Function CreateMap() As Boolean
+        Dim mColumns As Integer, mRows As Integer, mOrgCol As Integer, mOrgRow As Integer
+        Dim mOldCols As Integer, mOldRows As Integer, i As Integer, j As Integer
+        Dim mOldHex(,) As frmEditor.Hexes
+
+        CreateMap = False
+
+        Try
+            mColumns = Convert.ToInt32(txtColumns.Text)
+            mRows = Convert.ToInt32(txtRows.Text)
+            mOrgCol = Convert.ToInt32(txtOrgCol.Text)
+            mOrgRow = Convert.ToInt32(txtOrgRow.Text)
+
+            mOldHex = frmEditor.mHex
+            mOldCols = frmEditor.mMap.Cols
+            mOldRows = frmEditor.mMap.Rows
+            frmEditor.mMap.RedimMap(mColumns, mRows)
+            For i = 0 To mOldCols - 1
+                For j = 0 To mOldRows - 1
+                    If i + mOrgCol >= 0 And i + mOrgCol < mColumns And j + mOrgRow >= 0 And j + mOrgRow < mRows Then
+                        frmEditor.mHex(i + mOrgCol, j + mOrgRow) = mOldHex(i, j)
+                    End If
+                Next
+            Next
+            frmEditor.mMap.ValidMap = True
+            CreateMap = True
+
+        Catch ex As Exception
+            MsgBox("Failed: " & ex.Message, MsgBoxStyle.Exclamation, "Resize Map Error")
+        End Try
+
+    End Function
+
 End Class

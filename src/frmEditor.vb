@@ -48,6 +48,9 @@ Public Class frmEditor
     Private bDisplayHexData As Boolean
 
     Public Sub New()
+        ' Under Mono the scroll bars raise ValueChanged inside InitializeComponent, and their
+        ' handlers use mMap, so the map is made first.
+        mMap = New clsMap
         InitializeComponent()
         AddHandler btnChange.Click, AddressOf btnChange_Click
     End Sub
@@ -104,7 +107,6 @@ Public Class frmEditor
         TVF = New TV3D65.TVTextureFactory
 
         mLoader = New clsLoader
-        mMap = New clsMap
         mSaveToFile = New clsSaveToFile
 
         'Initialize keyboard, mouse, and joystick
@@ -153,6 +155,8 @@ Public Class frmEditor
 
         ' Load runs before the form is first shown, and the loop never returns to let that happen,
         ' so the form is shown and activated here.
+        ' Under Mono the form is mapped on screen only when it is shown again after a Hide.
+        Me.Hide()
         Me.Show()
         Me.Activate()
 
@@ -324,6 +328,39 @@ Public Class frmEditor
         chkSide5.Checked = False
 
 
+    End Sub
+    ''' <summary>
+    ''' Writes the edit controls into the selected hex: the terrain and height, and the side boxes'
+    ''' code into the feature that cbHex names, with hexsides copied onto the neighbours. That
+    ''' layer's section is flagged so Save writes it.
+    ''' </summary>
+    Private Sub btnChange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim iCol As Integer, iRow As Integer, iCode As Integer
+        Dim sFeature As String
+
+        If Not mMap.ValidMap Then Return
+
+        iCol = mMap.SelectedColumn
+        iRow = mMap.SelectedRow
+        ' List index 0 Clear to 8 Blocking are terrain codes 1 to 9.
+        mMap.SelectedTerrain = lbTerrain.SelectedIndex + 1
+        mMap.SelectedHeight = nudHeight.Value
+
+        iCode = GetNewCode()
+        sFeature = cbHex.Text
+        Select Case cbHex.SelectedIndex
+            Case 0 To 3
+                mMap.SelectedWays(sFeature, iCol, iRow) = iCode
+            Case 4 To 7
+                mMap.SelectedSide1(sFeature, iCol, iRow) = iCode
+                mMap.SetAdjHexsides(sFeature, iCol, iRow, iCode)
+            Case Else
+                mMap.SelectedSide2(sFeature, iCol, iRow) = iCode
+        End Select
+        bSections(cbHex.SelectedIndex + 3) = True
+
+        bDisplayHexData = True
+        bInitializeEditData = True
     End Sub
     ''' <summary>
     ''' Display codes: 0 none, 1 location, 2 height, 3 to 12 the hexside features in cbHex order.
