@@ -296,12 +296,14 @@ Public Class clsMap
     ''' <remarks>XML needs a ReInit/InitializeXML(cols, rows)</remarks>
     Public Sub RedimMap(ByVal iCols As Integer, ByVal iRows As Integer)
         ' The array holds (iCols + 1) by (iRows + 1) hexes and all earlier hex data is dropped.
-        ' The view start is reset so it cannot point past the new edge.
+        ' The view start and the selection are reset so they cannot point past the new edge.
         frmEditor.mHex = New frmEditor.Hexes(iCols, iRows) {}
         mRows = iRows
         mCols = iCols
         mRowStart = 0
         mColStart = 0
+        mRowSel = 0
+        mColSel = 0
     End Sub
 
     ''' <summary>

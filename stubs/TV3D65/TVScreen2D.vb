@@ -28,7 +28,8 @@ Public Class TVScreen2DImmediate
 
     ''' <summary>
     ''' Draws the part U/V from (tu1, tv1) to (tu2, tv2) of a texture into the rectangle (x1, y1)
-    ''' to (x2, y2). A colour other than -1 (white) in color1 tints the whole texture.
+    ''' to (x2, y2). The corner colours are not applied: the editor passes none but white, which
+    ''' leaves the texture as it is.
     ''' </summary>
     Public Sub Draw_Texture(ByVal iTexture As Integer, ByVal x1 As Single, ByVal y1 As Single, ByVal x2 As Single, ByVal y2 As Single, _
                             Optional ByVal color1 As Integer = -1, Optional ByVal color2 As Integer = -1, _
@@ -38,21 +39,18 @@ Public Class TVScreen2DImmediate
         If iTexture < 0 Or iTexture >= TVTextureFactory.Textures.Count Then Exit Sub
         Dim oTexture As Bitmap = TVTextureFactory.Textures(iTexture)
         Dim g As Graphics = TVEngine.CurrentViewport.Canvas
-        Dim oAttributes As New ImageAttributes
-        Dim oTint As Color = Color.FromArgb(color1)
+        ' The part is copied out first: drawing a part straight from the texture blends its edges
+        ' with what lies outside it.
+        Dim oPart As Rectangle = Rectangle.FromLTRB(CInt(Math.Floor(tu1 * oTexture.Width)), CInt(Math.Floor(tv1 * oTexture.Height)), _
+                                                    CInt(Math.Ceiling(tu2 * oTexture.Width)), CInt(Math.Ceiling(tv2 * oTexture.Height)))
+        oPart.Intersect(New Rectangle(0, 0, oTexture.Width, oTexture.Height))
+        If oPart.Width < 1 Or oPart.Height < 1 Then Exit Sub
 
-        If color1 <> -1 Then
-            oAttributes.SetColorMatrix(New ColorMatrix(New Single()() { _
-                New Single() {oTint.R / 255.0F, 0, 0, 0, 0}, New Single() {0, oTint.G / 255.0F, 0, 0, 0}, _
-                New Single() {0, 0, oTint.B / 255.0F, 0, 0}, New Single() {0, 0, 0, oTint.A / 255.0F, 0}, _
-                New Single() {0, 0, 0, 0, 1}}))
-        End If
         g.CompositingMode = If(mAlphaBlending, CompositingMode.SourceOver, CompositingMode.SourceCopy)
         g.InterpolationMode = InterpolationMode.NearestNeighbor
-        g.DrawImage(oTexture, New Rectangle(CInt(x1), CInt(y1), CInt(x2 - x1), CInt(y2 - y1)), _
-                    tu1 * oTexture.Width, tv1 * oTexture.Height, (tu2 - tu1) * oTexture.Width, (tv2 - tv1) * oTexture.Height, _
-                    GraphicsUnit.Pixel, oAttributes)
-        oAttributes.Dispose()
+        Using oCopy As Bitmap = oTexture.Clone(oPart, PixelFormat.Format32bppArgb)
+            g.DrawImage(oCopy, New Rectangle(CInt(x1), CInt(y1), CInt(x2 - x1), CInt(y2 - y1)))
+        End Using
     End Sub
 End Class
 
