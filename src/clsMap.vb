@@ -783,8 +783,8 @@ Public Class clsMap
                 tvM = frmEditor.TVM.VSubtract(tvXY1, tvXY2)
                 d = frmEditor.TVM.VLength(tvM)
                 ' Circles in neighbouring columns overlap, and the first centre found, column by
-                ' column, wins.
-                If Math.Abs(d) < 15 Then 'here's the key!
+                ' column, wins. Past the map's edge no hex is drawn, so none is found there.
+                If Math.Abs(d) < 15 And iO + mColStart < mCols And i + mRowStart < mRows Then 'here's the key!
                     mColSel = iO + mColStart
                     mRowSel = i + mRowStart
                     found = True

@@ -518,11 +518,15 @@ Public Class frmEditor
     Private Sub mnuHelpContents_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpContents.Click
         System.Windows.Forms.Help.ShowHelp(Me, hp1.HelpNamespace)
     End Sub
+    ''' <summary>
+    ''' Under Mono only ShowHelp with the file alone opens the help viewer; the index and search
+    ''' navigators do nothing there, so Index and Search open the file, whose viewer has both.
+    ''' </summary>
     Private Sub mnuHelpIndex_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpIndex.Click
-        System.Windows.Forms.Help.ShowHelpIndex(Me, hp1.HelpNamespace)
+        System.Windows.Forms.Help.ShowHelp(Me, hp1.HelpNamespace)
     End Sub
     Private Sub mnuHelpSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpSearch.Click
-        System.Windows.Forms.Help.ShowHelp(Me, hp1.HelpNamespace, HelpNavigator.Find, "")
+        System.Windows.Forms.Help.ShowHelp(Me, hp1.HelpNamespace)
     End Sub
     Private Sub mnuFileNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileNew.Click
         Dim mI As Integer
