@@ -10,7 +10,6 @@ Imports System.Runtime.ExceptionServices
 Module Editor
     Public Messages As New List(Of String)
     Private mAnswers As New Queue(Of Tuple(Of Func(Of Form, Boolean), Action(Of Form)))
-    Private mAnswered As Form
     Private mFailure As Exception
 
     ''' <summary>
@@ -123,6 +122,26 @@ Module Editor
             Main.myPic, New Object() {New MouseEventArgs(eButton, 1, x, y, 0)})
     End Sub
 
+    ''' <summary>
+    ''' A click on the centre of map hex (iCol, iRow), which must lie in the view.
+    ''' </summary>
+    Public Sub ClickHex(ByVal iCol As Integer, ByVal iRow As Integer, Optional ByVal eButton As MouseButtons = MouseButtons.Left)
+        Dim iC As Integer = iCol - frmEditor.mMap.ColStart
+        ClickMap(CInt(24.5 * iC + 18), (iRow - frmEditor.mMap.RowStart) * 30 + If(iC Mod 2 = 0, 15, 0) + 15, eButton)
+    End Sub
+
+    ''' <summary>
+    ''' The picture last drawn in a view (frmEditor.TVvp1, the map, or TVvp2, the selected hex).
+    ''' </summary>
+    Public Function Picture(ByVal oView As TV3D65.TVViewport) As Bitmap
+        Dim sFile As String = IO.Path.GetTempFileName()
+        frmEditor.TV.SetViewport(oView)
+        frmEditor.TV.Screenshot(sFile, TV3D65.CONST_TV_IMAGEFORMAT.TV_IMAGE_BMP)
+        Using oFile As New Bitmap(sFile)
+            Return New Bitmap(oFile)
+        End Using
+    End Function
+
     Private Sub Press(ByVal f As Form, ByVal sText As String)
         f.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = sText).PerformClick()
     End Sub
@@ -130,8 +149,7 @@ Module Editor
     Private Sub AnswerNext(ByVal sender As Object, ByVal e As EventArgs)
         If mAnswers.Count = 0 Then Exit Sub
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If f IsNot mAnswered AndAlso f.Visible AndAlso mAnswers.Peek().Item1(f) Then
-                mAnswered = f
+            If f.Visible AndAlso mAnswers.Peek().Item1(f) Then
                 Attempt(Sub() mAnswers.Dequeue().Item2.Invoke(f))
                 Exit For
             End If

@@ -87,8 +87,7 @@ Public Class FileTests
                 Assert.Equal(1, frmEditor.mHex(1, 1).iTerrain)
                 Assert.Equal(5 * 256, frmEditor.mHex(1, 0).iWays)
                 Assert.Equal(9 * 256, frmEditor.mHex(2, 1).iSide1)
-                Assert.True(frmEditor.bSections(8))
-                Assert.False(frmEditor.bSections(7))
+                Assert.True(frmEditor.bSections(4) And frmEditor.bSections(8))
             End Sub)
     End Sub
 
