@@ -181,6 +181,7 @@ terrainOK:
             frmEditor.mMap.Orientation = mOrientation
             'Reset Map
             frmEditor.mMap.RedimMap(mColumns, mRows)
+            frmEditor.mMap.InitializeWayCrossRef()
             'Clear All Hex Terrain
             For i = 0 To mColumns - 1
                 ' This writes mColumns times mRows hexes, for example 100 by 80 gives 8000. It

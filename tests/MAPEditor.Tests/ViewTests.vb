@@ -55,6 +55,29 @@ Public Class ViewTests
     End Sub
 
     <Fact>
+    Public Sub WaysOnANewMapAreDrawnFromTheirOwnTextureCell()
+        ' A trail sheet of 6 by 11 cells, each its own colour: red is 40 a column, green 20 a row.
+        Dim sSheet As String = IO.Path.GetTempFileName()
+        Using oSheet As New Bitmap(6 * 4, 11 * 4), g As Graphics = Graphics.FromImage(oSheet)
+            For iCol As Integer = 0 To 5
+                For iRow As Integer = 0 To 10
+                    g.FillRectangle(New SolidBrush(Color.FromArgb(iCol * 40, iRow * 20, 100)), iCol * 4, iRow * 4, 4, 4)
+                Next
+            Next
+            oSheet.Save(sSheet, Imaging.ImageFormat.Bmp)
+        End Using
+        Run(Sub()
+                frmEditor.TVF.LoadTexture(sSheet, "Trails")
+                NewMap(2, 1)
+                frmEditor.mMap.SelectedWays("Trails", 1, 0) = 1
+            End Sub,
+            Sub()
+                Dim c As Color = Picture(frmEditor.TVvp1).GetPixel(42, 15)
+                Assert.Equal(Color.FromArgb(5 * 40, 2 * 20, 100).ToArgb(), c.ToArgb())
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub PrintScreenWritesTheMapViewToScrnJpg()
         Dim oXplatUI As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI")
         Dim oMsg As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.Msg")
