@@ -37,7 +37,7 @@ Public Class EditTests
 
     <Fact>
     Public Sub ChangeWritesTheEditsIntoTheHexItsNeighboursAndTheSavedFile()
-        Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName() & ".map")
+        Dim sFile As String = TempFile("edit.map")
         Run(Sub() NewMap(10, 8),
             Sub()
                 Main.cbHex.SelectedIndex = 6

@@ -115,6 +115,15 @@ Module Editor
     End Sub
 
     ''' <summary>
+    ''' A path for sName in a new folder of its own.
+    ''' </summary>
+    Public Function TempFile(ByVal sName As String) As String
+        Dim sDir As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+        IO.Directory.CreateDirectory(sDir)
+        Return IO.Path.Combine(sDir, sName)
+    End Function
+
+    ''' <summary>
     ''' A left or right click at (x, y) in the map view.
     ''' </summary>
     Public Sub ClickMap(ByVal x As Integer, ByVal y As Integer, Optional ByVal eButton As MouseButtons = MouseButtons.Left)

@@ -2,12 +2,6 @@ Imports System.IO
 
 Public Class FileTests
 
-    Private Function TempFile(ByVal sName As String) As String
-        Dim sDir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-        Directory.CreateDirectory(sDir)
-        Return Path.Combine(sDir, sName)
-    End Function
-
     <Fact>
     Public Sub NewMakesTheMapWithTheDefaultTerrain()
         Run(Sub() NewMap(40, 30),

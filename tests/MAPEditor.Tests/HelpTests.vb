@@ -4,10 +4,8 @@ Public Class HelpTests
 
     <Fact>
     Public Sub HelpMenuHandsTheHelpFileToTheViewer()
-        Dim sDir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-        Dim sViewer As String = Path.Combine(sDir, "viewer")
-        Dim sLog As String = Path.Combine(sDir, "viewer.log")
-        Directory.CreateDirectory(sDir)
+        Dim sViewer As String = TempFile("viewer")
+        Dim sLog As String = sViewer & ".log"
         ' The viewer only records the file it is handed.
         File.WriteAllText(sViewer, "#!/bin/sh" & vbLf & "echo ""$1"" >> """ & sLog & """" & vbLf)
         Process.Start("chmod", "+x """ & sViewer & """").WaitForExit()
