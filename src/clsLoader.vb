@@ -31,6 +31,8 @@ Public Class clsLoader
                     MsgBox("File Not Found", MsgBoxStyle.Critical)
                     Exit Sub
                 End If
+            Else
+                Exit Sub
             End If
             frmEditor.mMap.InitializeWayCrossRef()
             ReadHPSMapFile(hdlgOpen.FileName)
@@ -336,10 +338,11 @@ Public Class clsLoader
                 sPlace = sPlace & ("Chk Sum: " & chkSum.ToString())
                 MsgBox(sPlace, MsgBoxStyle.Information, "Map File Summary")
                 ' Reached only when the whole file parsed without an exception. A parse error goes
-                ' to the catch below, and ValidMap is not set here.
+                ' to the catch below, which marks the partly read map invalid.
                 frmEditor.mMap.ValidMap = True
 
             Catch ex As Exception
+                frmEditor.mMap.ValidMap = False
                 MsgBox("Error Reading File: " & ex.Message, MsgBoxStyle.Critical, "Header Section")
             End Try
 

@@ -89,8 +89,8 @@ Public Class dfrmGoTo
             If IsNumeric(sEntry) = True Then
                 lConvert = Convert.ToInt32(sEntry)
                 lCol = lConvert
-                ' Accepted range is 0 to Cols - 2, e.g. Cols = 40 allows 0 to 38.
-                If (lConvert < 0) Or (lConvert >= (frmEditor.mMap.Cols - 1)) Then
+                ' Accepted range is 0 to Cols - 1, e.g. Cols = 40 allows 0 to 39.
+                If (lConvert < 0) Or (lConvert >= frmEditor.mMap.Cols) Then
                     sMessages = sMessages & "Column entry is out of range, please re-enter." & vbNewLine
                     Me.txtColumn.ForeColor = Color.Red
                     bValid = False
@@ -107,7 +107,7 @@ Public Class dfrmGoTo
             If IsNumeric(sEntry) = True Then
                 lConvert = Convert.ToInt32(sEntry)
                 lRow = lConvert
-                If (lConvert < 0) Or (lConvert >= (frmEditor.mMap.Rows - 1)) Then
+                If (lConvert < 0) Or (lConvert >= frmEditor.mMap.Rows) Then
                     sMessages = sMessages & "Row entry is out of range, please re-enter." & vbNewLine
                     Me.txtRow.ForeColor = Color.Red
                     bValid = False

@@ -128,7 +128,7 @@ group2Good:
 
         myReturn = False
         myMessages = myMessages + "Invalid Terrain selected, please correct." + vbNewLine
-        gbOrientation.ForeColor = System.Drawing.Color.Red
+        gbTerrain.ForeColor = System.Drawing.Color.Red
 group3Good:
 
         ' When every check passes this is an empty string, which clears the messages from the

@@ -84,7 +84,7 @@ Partial Public Class dfrmResize
             txtOrgCol.ForeColor = Color.Black
             If IsNumeric(Sentry) Then
                 OrgCol = Convert.ToInt32(Sentry)
-                If OrgCol < -1000 Or OrgCol > 10000 Then
+                If OrgCol < -1000 Or OrgCol > 1000 Then
                     errString &= "Origin Column entry is out of range, please re-enter." & vbCrLf
                     txtOrgCol.ForeColor = Color.Red
                     isValid = False

@@ -436,7 +436,7 @@ Public Class frmEditor
     Private Sub tbbNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbbNew.Click
         Dim mI As Integer
 
-        CreateNewMap()
+        If Not CreateNewMap() Then Return
         mI = mMap.Cols
         hsBar.Maximum = mI
         ' Resetting Value raises ValueChanged, which sets ColStart back to 0. Open does not reset
@@ -506,6 +506,8 @@ Public Class frmEditor
                     MsgBox("File Save Failed", MsgBoxStyle.Critical)
                     Return
                 End If
+            Else
+                Return
             End If
 
             mSaveToFile.HPS_Corinth_Format(mS)
@@ -530,7 +532,7 @@ Public Class frmEditor
     End Sub
     Private Sub mnuFileNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileNew.Click
         Dim mI As Integer
-        CreateNewMap()
+        If Not CreateNewMap() Then Return
         mI = mMap.Cols
         hsBar.Maximum = mI
         hsBar.Value = hsBar.Minimum
@@ -579,6 +581,7 @@ Public Class frmEditor
             mI = mMap.Rows
             vsBar.Maximum = mI
             DisplayMapStatus()
+            dNewMap.Dispose()
             dNewMap = Nothing
 
         Catch ex As Exception
@@ -633,14 +636,15 @@ Public Class frmEditor
 
     End Sub
 
-    Private Sub CreateNewMap()
+    Private Function CreateNewMap() As Boolean
         Dim dNewMap As dfrmNewMap
         Dim sMess As String
         Dim mI As Integer
 
-        ' Declining the prompt leaves the current map and the scroll bars untouched.
+        ' Declining the prompt leaves the current map and the scroll bars untouched, and returns
+        ' False so the callers keep the view where it is.
         If mMap.ValidMap Then
-            If MsgBox("There is an existing Map which will be cleared, do you want to continue?", MsgBoxStyle.YesNo, "Map Editor") = MsgBoxResult.No Then Return
+            If MsgBox("There is an existing Map which will be cleared, do you want to continue?", MsgBoxStyle.YesNo, "Map Editor") = MsgBoxResult.No Then Return False
             mMap.Clear()
         End If
 
@@ -658,9 +662,11 @@ Public Class frmEditor
         hsBar.Maximum = mI
         mI = mMap.Rows
         vsBar.Maximum = mI
+        dNewMap.Dispose()
         dNewMap = Nothing
         DisplayMapStatus()
-    End Sub
+        Return True
+    End Function
     Private Sub DisplayMapStatus()
 
         Try
@@ -750,6 +756,7 @@ Public Class frmEditor
             Else
                 sMess = "Canceled"
             End If
+            dGoTo.Dispose()
 
         Catch ex As Exception
             MsgBox("Go To Command Failed: " & ex.Message, MsgBoxStyle.Exclamation, "Map Editor")

@@ -46,9 +46,9 @@ Module Editor
                                     End If
                                 End Sub
         AddHandler oAnswers.Tick, AddressOf AnswerNext
+        ' The watchdog keeps ticking, so a dialog that a later line of the step opens is closed too.
         AddHandler oWatchdog.Tick, Sub()
-                                       oWatchdog.Stop()
-                                       mFailure = New TimeoutException("The editor did not finish the steps.")
+                                       If mFailure Is Nothing Then mFailure = New TimeoutException("The editor did not finish the steps.")
                                        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                                            If f IsNot Main Then f.Close()
                                        Next

@@ -39,14 +39,18 @@ Public Class FileTests
     End Sub
 
     <Fact>
-    Public Sub NewAsksFirstAndNoKeepsTheOpenMap()
-        Run(Sub() NewMap(12, 9),
+    Public Sub NewAsksFirstAndNoKeepsTheOpenMapAndItsView()
+        Run(Sub() NewMap(60, 40),
             Sub()
+                Main.hsBar.Value = 30
+                Main.vsBar.Value = 20
                 AnswerMessage("No")
                 Main.tbbNew.PerformClick()
                 Assert.StartsWith("There is an existing Map which will be cleared", Messages(0))
                 Assert.True(frmEditor.mMap.ValidMap)
-                Assert.Equal(12, frmEditor.mMap.Cols)
+                Assert.Equal(60, frmEditor.mMap.Cols)
+                Assert.Equal(30, Main.hsBar.Value)
+                Assert.Equal(13, frmEditor.mMap.RowStart)
             End Sub)
     End Sub
 
@@ -82,6 +86,22 @@ Public Class FileTests
                 Assert.Equal(5 * 256, frmEditor.mHex(1, 0).iWays)
                 Assert.Equal(9 * 256, frmEditor.mHex(2, 1).iSide1)
                 Assert.True(frmEditor.bSections(4) And frmEditor.bSections(8))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OpenOrSaveCancelledLeavesTheMapAsItIs()
+        ' A message box here would stay unanswered and time the run out.
+        Run(Sub() NewMap(12, 9),
+            Sub()
+                frmEditor.mHex(3, 2).iTerrain = 8
+                AnswerFile("", "Cancel")
+                Main.tbbOpen.PerformClick()
+                AnswerFile("", "Cancel")
+                Main.mnuFileSaveToHPS.PerformClick()
+                Assert.Empty(Messages)
+                Assert.Equal(8, frmEditor.mHex(3, 2).iTerrain)
+                Assert.Equal("Map: 12,9", Main.statusBarMap.Text)
             End Sub)
     End Sub
 

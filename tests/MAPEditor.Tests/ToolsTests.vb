@@ -71,11 +71,11 @@ Public Class ToolsTests
     End Sub
 
     <Fact>
-    Public Sub GoToOutsideTheMapStaysOpenWithTheFieldsInRed()
+    Public Sub GoToPastTheLastHexStaysOpenInRedAndTheLastHexIsIn()
         Run(Sub() NewMap(60, 40),
             Sub()
                 Answer(Of dfrmGoTo)(Sub(d)
-                                        d.txtColumn.Text = "59"
+                                        d.txtColumn.Text = "60"
                                         d.txtRow.Text = "x"
                                         d.OK_Button.PerformClick()
                                         Assert.True(d.Visible)
@@ -88,6 +88,17 @@ Public Class ToolsTests
                 Main.mnuToolsGoTo.PerformClick()
                 Assert.Equal(0, frmEditor.mMap.SelectedColumn)
                 Assert.Equal(0, frmEditor.mMap.ColStart)
+            End Sub,
+            Sub()
+                ' The last column and row, one less than the counts that the labels name, are in.
+                Answer(Of dfrmGoTo)(Sub(d)
+                                        d.txtColumn.Text = "59"
+                                        d.txtRow.Text = "39"
+                                        d.OK_Button.PerformClick()
+                                    End Sub)
+                Main.mnuToolsGoTo.PerformClick()
+                Assert.Equal(59, frmEditor.mMap.SelectedColumn)
+                Assert.Equal(39, frmEditor.mMap.SelectedRow)
             End Sub)
     End Sub
 
