@@ -403,9 +403,8 @@ Public Class clsMap
     Public Sub DrawScreen()
 
         'TV3D65 only supports floats
-        Dim iX1, iY1, iX2, iY2, iZ, iY0, iX3 As Single
-        Dim iC, iR, i, iO, iT, iTerr As Integer
-        Dim dFlipHt As Single
+        Dim fX1, fY1, fX2, fY2, fStagger, fColumnX, fRowY As Single
+        Dim iC, iR, i, iO, iHeight As Integer
         Dim sFlipText As String
         Dim cs As Single = 36
 
@@ -414,15 +413,15 @@ Public Class clsMap
 
             ' Screen columns are 24.5 pixels apart, so the 36-pixel-wide hexes overlap. Even
             ' screen columns sit 15 pixels lower, which is half a row.
-            iY0 = iO * 24.5
+            fColumnX = iO * 24.5
             iC = iO + mColStart
             If iC >= mCols Then
                 Exit For
             End If
             If iO Mod 2 = 0 Then
-                iZ = 15
+                fStagger = 15
             Else
-                iZ = 0
+                fStagger = 0
             End If
 
             For i = 0 To 15
@@ -435,50 +434,48 @@ Public Class clsMap
                     Exit For
                 End If
 
-                ' iX1 and iY2 are the top-left corner, and iX3 and iX2 the bottom-right, in the
+                ' fX1 and fY1 are the top-left corner, and fX2 and fY2 the bottom-right, in the
                 ' order DrawHex and Draw_Texture take them. For screen column 2, row 3, x runs
                 ' from 49 to 85 and y from 105 to 135.
-                iY1 = i * 30
-                iY2 = iY1 + iZ
-                iX2 = iY1 + 30 + iZ
-                iX1 = iY0 - 0
-                iX3 = iY0 + cs
+                fRowY = i * 30
+                fY1 = fRowY + fStagger
+                fY2 = fRowY + 30 + fStagger
+                fX1 = fColumnX
+                fX2 = fColumnX + cs
 
                 frmEditor.TVScr.Action_Begin2D()
                 ' Terrain, ways and hexsides go down first, so the outline, border pieces and
                 ' highlight drawn next lie over them. DrawHex also fills sFlipText with a way or
                 ' hexside code when iDisplay asks for one.
-                DrawHex(iC, iR, sFlipText, iX1, iY2, iX3, iX2)
+                DrawHex(iC, iR, sFlipText, fX1, fY1, fX2, fY2)
 
-                iT = (frmEditor.mHex(iC, iR).iTerrain And HeightMask) / 256
-                iTerr = frmEditor.mHex(iC, iR).iTerrain And TerrainMask
-                dFlipHt = 0.035714 * iT
+                iHeight = (frmEditor.mHex(iC, iR).iTerrain And HeightMask) / 256
 
                 ' The selected hex gets the highlight instead of the outline, so a selected border
                 ' hex shows no border piece. The left and right columns are tested before the top
                 ' and bottom rows, so corner hexes get the side piece.
                 If iC = mColSel And iR = mRowSel Then
-                    frmEditor.TVScr.Draw_Texture(frmEditor.TVG.GetTex("HighlightHex"), iX1, iY2, iX3, iX2)
+                    frmEditor.TVScr.Draw_Texture(frmEditor.TVG.GetTex("HighlightHex"), fX1, fY1, fX2, fY2)
                 ElseIf iC = 0 Then
-                    frmEditor.TVScr.Draw_Texture(frmEditor.TVG.GetTex("Hex"), iX1, iY2, iX3, iX2)
-                    frmEditor.TVScr.Draw_Texture(frmEditor.TVG.GetTex("LeftSide"), iX1, iY2, iX3, iX2)
+                    frmEditor.TVScr.Draw_Texture(frmEditor.TVG.GetTex("Hex"), fX1, fY1, fX2, fY2)
+                    frmEditor.TVScr.Draw_Texture(frmEditor.TVG.GetTex("LeftSide"), fX1, fY1, fX2, fY2)
                 ElseIf iC = mCols - 1 Then
-                    frmEditor.TVScr.Draw_Texture(frmEditor.TVG.GetTex("Hex"), iX1, iY2, iX3, iX2)
-                    frmEditor.TVScr.Draw_Texture(frmEditor.TVG.GetTex("RightSide"), iX1, iY2, iX3, iX2)
+                    frmEditor.TVScr.Draw_Texture(frmEditor.TVG.GetTex("Hex"), fX1, fY1, fX2, fY2)
+                    frmEditor.TVScr.Draw_Texture(frmEditor.TVG.GetTex("RightSide"), fX1, fY1, fX2, fY2)
                 ElseIf iR = 0 And iC Mod 2 <> 0 Then 'Top Hexes
-                    frmEditor.TVScr.Draw_Texture(frmEditor.TVG.GetTex("Hex"), iX1, iY2, iX3, iX2)
-                    frmEditor.TVScr.Draw_Texture(frmEditor.TVG.GetTex("TopOdd"), iX1, iY2, iX3, iX2)
-                ElseIf iR = 0 And (iC + 2) Mod 2 = 0 Then
-                    frmEditor.TVScr.Draw_Texture(frmEditor.TVG.GetTex("Hex"), iX1, iY2, iX3, iX2)
-                    frmEditor.TVScr.Draw_Texture(frmEditor.TVG.GetTex("TopEven"), iX1, iY2, iX3, iX2)
+                    frmEditor.TVScr.Draw_Texture(frmEditor.TVG.GetTex("Hex"), fX1, fY1, fX2, fY2)
+                    frmEditor.TVScr.Draw_Texture(frmEditor.TVG.GetTex("TopOdd"), fX1, fY1, fX2, fY2)
+                ElseIf iR = 0 And iC Mod 2 = 0 Then
+                    frmEditor.TVScr.Draw_Texture(frmEditor.TVG.GetTex("Hex"), fX1, fY1, fX2, fY2)
+                    frmEditor.TVScr.Draw_Texture(frmEditor.TVG.GetTex("TopEven"), fX1, fY1, fX2, fY2)
                 ElseIf iR = mRows - 1 And iC Mod 2 <> 0 Then 'Bottom Hexes
-                    frmEditor.TVScr.Draw_Texture(frmEditor.TVG.GetTex("Hex"), iX1, iY2, iX3, iX2)
-                    frmEditor.TVScr.Draw_Texture(frmEditor.TVG.GetTex("BtmOdd"), iX1, iY2, iX3, iX2)
-                ElseIf iR = mRows - 1 And (iC + 2) Mod 2 = 0 Then
-                    frmEditor.TVScr.Draw_Texture(frmEditor.TVG.GetTex("Hex"), iX1, iY2, iX3, iX2)
-                    frmEditor.TVScr.Draw_Texture(frmEditor.TVG.GetTex("BtmEven"), iX1, iY2, iX3, iX2)
+                    frmEditor.TVScr.Draw_Texture(frmEditor.TVG.GetTex("Hex"), fX1, fY1, fX2, fY2)
+                    frmEditor.TVScr.Draw_Texture(frmEditor.TVG.GetTex("BtmOdd"), fX1, fY1, fX2, fY2)
+                ElseIf iR = mRows - 1 And iC Mod 2 = 0 Then
+                    frmEditor.TVScr.Draw_Texture(frmEditor.TVG.GetTex("Hex"), fX1, fY1, fX2, fY2)
+                    frmEditor.TVScr.Draw_Texture(frmEditor.TVG.GetTex("BtmEven"), fX1, fY1, fX2, fY2)
                 Else
-                    frmEditor.TVScr.Draw_Texture(frmEditor.TVG.GetTex("Hex"), iX1, iY2, iX3, iX2)
+                    frmEditor.TVScr.Draw_Texture(frmEditor.TVG.GetTex("Hex"), fX1, fY1, fX2, fY2)
                 End If
                 frmEditor.TVScr.Action_End2D()
 
@@ -488,13 +485,13 @@ Public Class clsMap
                 End If
 
                 If frmEditor.iDisplay = 2 Then 'Height
-                    sFlipText = iT.ToString()
+                    sFlipText = iHeight.ToString()
                 End If
 
                 If sFlipText <> "" Then
                     ' Text is drawn after Action_End2D, so it lies over the hex.
                     frmEditor.TVTxt.Action_BeginText(False)
-                    frmEditor.TVTxt.NormalFont_DrawText(sFlipText, iX1 + 10, iY2 + 10, _
+                    frmEditor.TVTxt.NormalFont_DrawText(sFlipText, fX1 + 10, fY1 + 10, _
                     frmEditor.TVG.RGBA(1, 0, 0, 1), frmEditor.iFont)
                     frmEditor.TVTxt.Action_EndText()
                 End If
@@ -527,7 +524,7 @@ Public Class clsMap
         Dim iCode As Integer
         Dim sCode As String = ""
 
-        ' Draw Main Terrain Porton
+        ' Draw Main Terrain Portion
         Select Case iTerrain
             ' Terrain 1 is bare ground. Codes 2 to 6 lay a Features cell over the ground, and 7 to
             ' 9 draw only a Features cell. Features cells are 1/6 wide and 1/16 (0.0625) tall. Any
@@ -693,7 +690,7 @@ Public Class clsMap
                     ' The Double from Math.Pow is converted to a whole number for the And, and the
                     ' test is true when bit i of iCode is set.
                     If Math.Pow(2, i) And iCode Then
-                        fU0 = (i - 0) * 0.142857
+                        fU0 = i * 0.142857
                         Dim iIdx As Integer
                         Select Case sType
                             Case "Embankments" : iIdx = 9
@@ -772,9 +769,9 @@ Public Class clsMap
             dC = 24.5 * iO 'Column offset (vert distance between near-baseline centers)
 
             If iO Mod 2 = 0 Then
-                dOffset = 15 'even rows
+                dOffset = 15 'even columns
             Else
-                dOffset = 0.0 'odd rows
+                dOffset = 0.0 'odd columns
             End If
 
             tvXY1.x = dC + 18 '(36 / 2) of cellwidth 'half of width of hex
