@@ -8,7 +8,7 @@ Public Class clsLoader
     Dim mFileName As String
 
     Public Sub LoadMapFile()
-        Dim V As Integer
+        Dim iSlash As Integer
         Dim hdlgOpen As New System.Windows.Forms.OpenFileDialog()
         Try
             hdlgOpen.InitialDirectory = "..\bin\Projects"
@@ -20,10 +20,10 @@ Public Class clsLoader
                 ' Dir returns an empty string when the file does not exist.
                 If Dir(hdlgOpen.FileName, vbNormal) <> "" Then
                     mFileName = hdlgOpen.FileName
-                    V = InStrRev(mFileName, "\")
+                    iSlash = InStrRev(mFileName, "\")
                     ' InStrRev returns 0 when there is no backslash, and Mid then returns the
                     ' whole name. Example: "C:\maps\a.map" gives 8, then "a.map".
-                    Dim sFile As String = Mid(mFileName, V + 1)
+                    Dim sFile As String = Mid(mFileName, iSlash + 1)
                     frmEditor.mMap.FileName = sFile
 
                     frmEditor.Text = "MAP Editor - " & sFile
@@ -76,7 +76,6 @@ Public Class clsLoader
     End Property
 
     Private Sub ReadHPSMapFile(ByVal sFile As String)
-        Dim V As Integer
         Dim x As Integer
         Dim y As Integer
         Dim bChk As Boolean
@@ -89,30 +88,26 @@ Public Class clsLoader
         Dim fileVer As Integer
         Dim txt As String
         Dim t As Integer
-        Dim sFile2 As String
-        Dim sAll As String
+        Dim sContents As String
+        Dim sChar As String
         Dim i As Integer
-        Dim hX As Integer
         Dim state As Integer
         Dim c As Integer
-        Dim count As Integer
         Dim p As Integer
-        Dim sPlace As String
-        Dim lineNo As Integer
+        Dim sSummary As String
         Dim fieldNo As Integer
 
         Try
 
             ' A failure to read the file is reported by the outer handler. Parse errors are caught
             ' by the inner one.
-            sFile2 = My.Computer.FileSystem.ReadAllText(sFile)
-            V = Len(sFile2)
+            sContents = My.Computer.FileSystem.ReadAllText(sFile)
             Dim mSb As StringBuilder = New StringBuilder
 
             Try
-                lineNo = 1 : p = 1
+                p = 1
                 x = 0 : y = 0 : state = 0
-                hX = 0 : fieldNo = 0 : count = 0
+                fieldNo = 0
                 ' sPlaces is cleared up front and filled only after the whole file is read, so a
                 ' failed load leaves it empty.
                 txt = "" : frmEditor.sPlaces = "" : c = 0
@@ -120,10 +115,9 @@ Public Class clsLoader
                     frmEditor.bSections(i) = False
                 Next
 
-                For i = 1 To V
-                    count = (count + 1)
-                    sAll = Mid(sFile2, count, 1)
-                    c = Asc(sAll)
+                For i = 1 To Len(sContents)
+                    sChar = Mid(sContents, i, 1)
+                    c = Asc(sChar)
                     Select Case state
                         Case 0  'MAP Header
                             If p = 1 Then
@@ -131,11 +125,11 @@ Public Class clsLoader
                                     ' Each printable character overwrites fileVer, so only a
                                     ' single-digit version is kept. A non-digit throws and ends
                                     ' the load.
-                                    fileVer = Convert.ToInt32(sAll)
+                                    fileVer = Convert.ToInt32(sChar)
                                 End If
                             ElseIf p = 2 Then
-                                txt = txt & sAll
-                                If sAll = " " Then
+                                txt = txt & sChar
+                                If sChar = " " Then
                                     ' The delimiter is appended before parsing, and
                                     ' Convert.ToInt32 accepts the trailing space or CR as white
                                     ' space. Example: "20 15" gives cols 20 and rows 15.
@@ -146,11 +140,10 @@ Public Class clsLoader
                                     ' With bare LF endings, rows stays 0.
                                     rows = Convert.ToInt32(txt)
                                     txt = ""
-                                    hX = cols * rows + cols + rows 'Length of hex area
                                 End If
                             ElseIf p = 3 Then
-                                txt = txt & sAll
-                                If sAll = " " Or c = 13 Then
+                                txt = txt & sChar
+                                If sChar = " " Or c = 13 Then
                                     fieldNo = (fieldNo + 1)
                                     If fieldNo = 1 Then
                                         baseHt = Convert.ToInt32(txt)
@@ -182,7 +175,7 @@ Public Class clsLoader
                                     ' Any character not listed stores terrain 0, including the CR
                                     ' and LF of a short row. A space is terrain 1, so trailing
                                     ' spaces in a row are data.
-                                    Select Case sAll
+                                    Select Case sChar
                                         Case " "
                                             frmEditor.mHex(x, y).iTerrain = 1
                                         Case "f"
@@ -214,12 +207,12 @@ Public Class clsLoader
                                 ' Elevation is added on top of the terrain code set in state 1, so
                                 ' terrain stays below 256. Example: "f" (2) with elevation "c"
                                 ' (12) gives 2 + 12 * 256 = 3074.
-                                frmEditor.mHex(x, y).iTerrain = CType(frmEditor.mHex(x, y).iTerrain + (t * 256), Integer)
+                                frmEditor.mHex(x, y).iTerrain = frmEditor.mHex(x, y).iTerrain + (t * 256)
                             ElseIf c > 96 And c < 123 Then
                                 ' "0"-"9" give 0-9 and "a"-"z" give 10-35. Other characters, upper
                                 ' case included, add nothing but still take a column.
                                 t = (c - 96) + 9
-                                frmEditor.mHex(x, y).iTerrain = CType(frmEditor.mHex(x, y).iTerrain + (t * 256), Integer)
+                                frmEditor.mHex(x, y).iTerrain = frmEditor.mHex(x, y).iTerrain + (t * 256)
                             End If
                             x = x + 1
 
@@ -228,11 +221,11 @@ Public Class clsLoader
                             ' straight to the next section without reading rows. "1" marks it
                             ' present, and its rows follow.
                             If bChk = True Then
-                                If sAll = "0" Then  'process not done
+                                If sChar = "0" Then  'process not done
                                     frmEditor.bSections(state) = False
                                     state = state + 1
                                     y = 0
-                                ElseIf sAll = "1" Then  'processing done
+                                ElseIf sChar = "1" Then  'processing done
                                     bChk = False
                                     frmEditor.bSections(state) = True
                                     y = 0
@@ -246,27 +239,27 @@ Public Class clsLoader
                                         Case 3
                                             frmEditor.mHex(x, y - 1).iWays = t
                                         Case 4
-                                            frmEditor.mHex(x, y - 1).iWays = CType(frmEditor.mHex(x, y - 1).iWays + (t * 256), Integer)
+                                            frmEditor.mHex(x, y - 1).iWays = frmEditor.mHex(x, y - 1).iWays + (t * 256)
                                         Case 5
-                                            frmEditor.mHex(x, y - 1).iWays = CType(frmEditor.mHex(x, y - 1).iWays + (t * 65536), Integer)
+                                            frmEditor.mHex(x, y - 1).iWays = frmEditor.mHex(x, y - 1).iWays + (t * 65536)
                                         Case 6
                                             ' Each section supplies one byte, and sections 3-6
                                             ' build iWays from low byte to high. t is at most 63,
                                             ' so the top byte stays below 128 and the sum never
                                             ' goes negative: 63 * 16777216 = 1056964608.
-                                            frmEditor.mHex(x, y - 1).iWays = CType(frmEditor.mHex(x, y - 1).iWays + (t * 16777216), Integer)
+                                            frmEditor.mHex(x, y - 1).iWays = frmEditor.mHex(x, y - 1).iWays + (t * 16777216)
                                         Case 7
                                             frmEditor.mHex(x, y - 1).iSide1 = t
                                         Case 8
-                                            frmEditor.mHex(x, y - 1).iSide1 = CType(frmEditor.mHex(x, y - 1).iSide1 + (t * 256), Integer)
+                                            frmEditor.mHex(x, y - 1).iSide1 = frmEditor.mHex(x, y - 1).iSide1 + (t * 256)
                                         Case 9
-                                            frmEditor.mHex(x, y - 1).iSide1 = CType(frmEditor.mHex(x, y - 1).iSide1 + (t * 65536), Integer)
+                                            frmEditor.mHex(x, y - 1).iSide1 = frmEditor.mHex(x, y - 1).iSide1 + (t * 65536)
                                         Case 10
-                                            frmEditor.mHex(x, y - 1).iSide1 = CType(frmEditor.mHex(x, y - 1).iSide1 + (t * 16777216), Integer)
+                                            frmEditor.mHex(x, y - 1).iSide1 = frmEditor.mHex(x, y - 1).iSide1 + (t * 16777216)
                                         Case 11
                                             frmEditor.mHex(x, y - 1).iSide2 = t
                                         Case 12
-                                            frmEditor.mHex(x, y - 1).iSide2 = CType(frmEditor.mHex(x, y - 1).iSide2 + (t * 256), Integer)
+                                            frmEditor.mHex(x, y - 1).iSide2 = frmEditor.mHex(x, y - 1).iSide2 + (t * 256)
                                     End Select
                                 End If
                                 x = (x + 1)
@@ -276,8 +269,7 @@ Public Class clsLoader
                             ' CR is dropped here, and each LF below appends vbCrLf. Place names
                             ' therefore come out with CRLF breaks.
                             If c > 31 And c < 128 Then
-                                t = c - 32
-                                mSb.Append(sAll)
+                                mSb.Append(sChar)
 
                             End If
 
@@ -285,7 +277,6 @@ Public Class clsLoader
 
                     'End of Line
                     If c = 10 Then
-                        lineNo = lineNo + 1
                         p = p + 1
 
                         Select Case state
@@ -332,11 +323,11 @@ Public Class clsLoader
                 frmEditor.sPlaces = mSb.ToString
                 frmEditor.mMap.FileVersion = fileVer
                 frmEditor.mMap.CheckSum = chkSum
-                sPlace = ("Version: " & fileVer & vbCrLf)
-                sPlace = sPlace & ("Columns: " & cols.ToString() & "  Rows: " & rows.ToString() & vbCrLf)
-                sPlace = sPlace & ("Base Ht: " & baseHt.ToString() & "  Level: " & levelHt.ToString() & "  North: " & north.ToString() & vbCrLf)
-                sPlace = sPlace & ("Chk Sum: " & chkSum.ToString())
-                MsgBox(sPlace, MsgBoxStyle.Information, "Map File Summary")
+                sSummary = ("Version: " & fileVer & vbCrLf)
+                sSummary = sSummary & ("Columns: " & cols.ToString() & "  Rows: " & rows.ToString() & vbCrLf)
+                sSummary = sSummary & ("Base Ht: " & baseHt.ToString() & "  Level: " & levelHt.ToString() & "  North: " & north.ToString() & vbCrLf)
+                sSummary = sSummary & ("Chk Sum: " & chkSum.ToString())
+                MsgBox(sSummary, MsgBoxStyle.Information, "Map File Summary")
                 ' Reached only when the whole file parsed without an exception. A parse error goes
                 ' to the catch below, which marks the partly read map invalid.
                 frmEditor.mMap.ValidMap = True

@@ -8,12 +8,12 @@ Public Class clsSaveToFile
     Dim FourthByteMask As Integer
 
     Public Sub New()
-        TerrainMask = CInt(System.Convert.ToInt32("000000ff", 16)) 'Hex 255
-        HeightMask = CInt(System.Convert.ToInt32("0000ff00", 16)) 'Hex 65280
-        FirstByteMask = CInt(System.Convert.ToInt32("000000ff", 16)) 'Hex 255
-        SecondByteMask = CInt(System.Convert.ToInt32("0000ff00", 16)) 'Hex 65280
-        ThirdByteMask = CInt(System.Convert.ToInt32("00ff0000", 16)) 'Hex 16711680
-        FourthByteMask = CInt(System.Convert.ToInt32("ff000000", 16)) 'Hex -16777216
+        TerrainMask = System.Convert.ToInt32("000000ff", 16) 'Hex 255
+        HeightMask = System.Convert.ToInt32("0000ff00", 16) 'Hex 65280
+        FirstByteMask = System.Convert.ToInt32("000000ff", 16) 'Hex 255
+        SecondByteMask = System.Convert.ToInt32("0000ff00", 16) 'Hex 65280
+        ThirdByteMask = System.Convert.ToInt32("00ff0000", 16) 'Hex 16711680
+        FourthByteMask = System.Convert.ToInt32("ff000000", 16) 'Hex -16777216
 
         mFileName = "Test.map"
 
@@ -29,8 +29,7 @@ Public Class clsSaveToFile
             Dim iCounter As Integer, lRow As Integer, lCol As Integer
             Dim lConvert As Integer, lValue As Integer
             Dim TextArray() As Byte, sBuilder As System.Text.StringBuilder
-            Dim sEOL As String = Chr(13) & Chr(10),
-            sTitle As String, sTerrain As String
+            Dim sEOL As String = Chr(13) & Chr(10), sTerrain As String
 
 
             sBuilder = New System.Text.StringBuilder
@@ -40,7 +39,6 @@ Public Class clsSaveToFile
             lValue = CalcHPScksum()
 
             'Header...
-            sTitle = "1" & sEOL
             sBuilder.Append("1" & sEOL)
             sBuilder.Append(frmEditor.mMap.Cols.ToString & " " & frmEditor.mMap.Rows.ToString & sEOL)
             sBuilder.Append(frmEditor.mMap.BaseHeight.ToString & " " & frmEditor.mMap.LevelHeight & " ")
@@ -141,7 +139,6 @@ Public Class clsSaveToFile
             ' Place names are appended as they are, with no line ending added.
             sBuilder.Append(frmEditor.sPlaces)
 
-            lConvert = Len(sTitle)
             lConvert = sBuilder.Length
 
             ' ReDim takes the upper bound, so the array is one longer than the text; its last byte
@@ -180,7 +177,7 @@ Public Class clsSaveToFile
     Public Function CalcHPScksum() As Integer
         Dim lSum As Integer = -1 'Initial Value In HPS Files.
 
-        Dim iRow As Integer, iCol As Integer, iLevels As Integer, lValue As Integer, iCount As Integer
+        Dim iRow As Integer, iCol As Integer, iLevels As Integer, iCount As Integer
 
         Try
             iCount = frmEditor.mMap.Cols * frmEditor.mMap.Rows + frmEditor.mMap.Cols + frmEditor.mMap.Rows
@@ -216,7 +213,6 @@ Public Class clsSaveToFile
                             iCount = iCount - 1 'X
                     End Select
 
-                    iLevels = CInt((frmEditor.mHex(iCol, iRow).iTerrain And HeightMask) / 256) '65536
                     'Don't Add to Total For Level Hexagon
 
                     'Shift 24
