@@ -113,8 +113,8 @@ Public Class frmEditor
         TVInp.Initialize(True, True)
 
         'setup normal font
-        iFont = TVTxt.NormalFont_Create("Font", "Ariel", 12, True, False, False)
-        iFont1 = TVTxt.NormalFont_Create("Font1", "Ariel", 20, True, False, False)
+        iFont = TVTxt.NormalFont_Create("Font", "Arial", 12, True, False, False)
+        iFont1 = TVTxt.NormalFont_Create("Font1", "Arial", 20, True, False, False)
 
         mLoader.ReadTextures()
 
@@ -122,28 +122,30 @@ Public Class frmEditor
         TVScr.Settings_SetAlphaBlending(True, CONST_TV_BLENDINGMODE.TV_BLEND_ALPHA)
 
         'Add items to combo and list box control
-        lbTerrain.Items.add("Clear")     ' Clear, Forest, Orchard, Field, Rough, Town, Swamp, Water, Blocking
-        lbTerrain.Items.add("Forest")     ' Clear, Forest, Orchard, Field, Rough, Town, Swamp, Water, Blocking
-        lbTerrain.Items.add("Orchard")     ' Clear, Forest, Orchard, Field, Rough, Town, Swamp, Water, Blocking
-        lbTerrain.Items.add("Field")     ' Clear, Forest, Orchard, Field, Rough, Town, Swamp, Water, Blocking
-        lbTerrain.Items.add("Rough")     ' Clear, Forest, Orchard, Field, Rough, Town, Swamp, Water, Blocking
-        lbTerrain.Items.add("Town")     ' Clear, Forest, Orchard, Field, Rough, Town, Swamp, Water, Blocking
-        lbTerrain.Items.add("Swamp")     ' Clear, Forest, Orchard, Field, Rough, Town, Swamp, Water, Blocking
-        lbTerrain.Items.add("Water")     ' Clear, Forest, Orchard, Field, Rough, Town, Swamp, Water, Blocking
-        lbTerrain.Items.add("Blocking")     ' Clear, Forest, Orchard, Field, Rough, Town, Swamp, Water, Blocking
+        ' Clear, Forest, Orchard, Field, Rough, Town, Swamp, Water, Blocking
+        lbTerrain.Items.Add("Clear")
+        lbTerrain.Items.Add("Forest")
+        lbTerrain.Items.Add("Orchard")
+        lbTerrain.Items.Add("Field")
+        lbTerrain.Items.Add("Rough")
+        lbTerrain.Items.Add("Town")
+        lbTerrain.Items.Add("Swamp")
+        lbTerrain.Items.Add("Water")
+        lbTerrain.Items.Add("Blocking")
 
         ' The list order matches the iDisplay codes 3 to 12 and the iWays bit order, so cbHex
         ' index n is display code n + 3 and way bit 2^n.
-        cbHex.Items.add("Trails")         'Trails, roads, pikes, railroads, small streams, creeks, fences, stonewalls, embankments, large cuts, none
-        cbHex.Items.add("Roads")         'Trails, roads, pikes, railroads, small streams, creeks, fences, stonewalls, embankments, large cuts, none
-        cbHex.Items.add("Pikes")         'Trails, roads, pikes, railroads, small streams, creeks, fences, stonewalls, embankments, large cuts, none
-        cbHex.Items.add("Railroads")         'Trails, roads, pikes, railroads, small streams, creeks, fences, stonewalls, embankments, large cuts, none
-        cbHex.Items.add("Streams")         'Trails, roads, pikes, railroads, small streams, creeks, fences, stonewalls, embankments, large cuts, none
-        cbHex.Items.add("Creeks")         'Trails, roads, pikes, railroads, small streams, creeks, fences, stonewalls, embankments, large cuts, none
-        cbHex.Items.add("Fences")         'Trails, roads, pikes, railroads, small streams, creeks, fences, stonewalls, embankments, large cuts, none
-        cbHex.Items.add("Stonewalls")         'Trails, roads, pikes, railroads, small streams, creeks, fences, stonewalls, embankments, large cuts, none
-        cbHex.Items.add("Embankments")         'Trails, roads, pikes, railroads, small streams, creeks, fences, stonewalls, embankments, large cuts, none
-        cbHex.Items.add("Cuts")         'Trails, roads, pikes, railroads, small streams, creeks, fences, stonewalls, embankments, large cuts, none
+        'Trails, roads, pikes, railroads, small streams, creeks, fences, stonewalls, embankments, large cuts, none
+        cbHex.Items.Add("Trails")
+        cbHex.Items.Add("Roads")
+        cbHex.Items.Add("Pikes")
+        cbHex.Items.Add("Railroads")
+        cbHex.Items.Add("Streams")
+        cbHex.Items.Add("Creeks")
+        cbHex.Items.Add("Fences")
+        cbHex.Items.Add("Stonewalls")
+        cbHex.Items.Add("Embankments")
+        cbHex.Items.Add("Cuts")
         ' Setting the index raises SelectedIndexChanged and sets both edit flags. MainLoop clears
         ' them again before the first frame.
         cbHex.SelectedIndex = 0
@@ -245,21 +247,13 @@ Public Class frmEditor
     End Sub
     Private Sub cbHex_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbHex.SelectedIndexChanged
         'Trails, roads, pikes, railroads, small streams, creeks, fences, stonewalls, embankments, large cuts, none
-        Dim iIndex As Integer
-
-        iIndex = cbHex.SelectedIndex
         bDisplayHexData = True
         bInitializeEditData = True
 
     End Sub
 
     Private Sub chkSide0_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkSide0.CheckedChanged
-
-        Dim iNewCode As Integer
-
-        iNewCode = GetNewCode()
-        lblNum.Text = iNewCode.ToString
-
+        lblNum.Text = GetNewCode.ToString
     End Sub
 
     Private Sub chkSide1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkSide1.CheckedChanged
@@ -284,12 +278,6 @@ Public Class frmEditor
     End Sub
 
     Private Sub myPic_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles myPic.MouseClick
-        Dim fPointX As Single
-        Dim fPointY As Single
-
-        fPointX = e.X
-        fPointY = e.Y
-
         If e.Button = MouseButtons.Left And mMap.ValidMap Then
 
             If mMap.FindHex(e.X, e.Y) Then
@@ -434,27 +422,19 @@ Public Class frmEditor
     End Sub
 
     Private Sub tbbNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbbNew.Click
-        Dim mI As Integer
-
         If Not CreateNewMap() Then Return
-        mI = mMap.Cols
-        hsBar.Maximum = mI
+        hsBar.Maximum = mMap.Cols
         ' Resetting Value raises ValueChanged, which sets ColStart back to 0. Open does not reset
         ' it, so the old scroll position is kept.
         hsBar.Value = hsBar.Minimum
-        mI = mMap.Rows
-        vsBar.Maximum = mI
+        vsBar.Maximum = mMap.Rows
         vsBar.Value = vsBar.Minimum
 
     End Sub
     Private Sub tbbOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbbOpen.Click
-        Dim mI As Integer
-
         mLoader.LoadMapFile()
-        mI = mMap.Cols
-        hsBar.Maximum = mI
-        mI = mMap.Rows
-        vsBar.Maximum = mI
+        hsBar.Maximum = mMap.Cols
+        vsBar.Maximum = mMap.Rows
         DisplayMapStatus()
     End Sub
     Private Sub tbbGoTo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbbGoTo.Click
@@ -468,23 +448,19 @@ Public Class frmEditor
 
     End Sub
     Private Sub mnuFileOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileOpen.Click
-        Dim mI As Integer
-
         mLoader.LoadMapFile()
-        mI = mMap.Cols
-        hsBar.Maximum = mI
-        mI = mMap.Rows
-        vsBar.Maximum = mI
+        hsBar.Maximum = mMap.Cols
+        vsBar.Maximum = mMap.Rows
         DisplayMapStatus()
     End Sub
     Private Sub mnuFileSaveToHPS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileSaveToHPS.Click
         Dim oFile As SaveFileDialog
-        Dim mI As Integer
-        Dim mS As String
+        Dim iSlash As Integer
+        Dim sPath As String
         Dim sFilename As String
 
         oFile = New SaveFileDialog
-        mS = ""
+        sPath = ""
 
         Try
             oFile.InitialDirectory = "..\Projects"
@@ -495,12 +471,12 @@ Public Class frmEditor
 
             If oFile.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 If Not oFile.FileName = "" Then
-                    mS = oFile.FileName
+                    sPath = oFile.FileName
                     ' Only the part after the last backslash is kept as the map name.
                     ' "C:\maps\a.map" gives "a.map". With no backslash, InStrRev returns 0 and the
                     ' whole string is used.
-                    mI = InStrRev(mS, "\")
-                    sFilename = Mid(mS, mI + 1)
+                    iSlash = InStrRev(sPath, "\")
+                    sFilename = Mid(sPath, iSlash + 1)
                     mMap.FileName = sFilename
                 Else
                     MsgBox("File Save Failed", MsgBoxStyle.Critical)
@@ -510,7 +486,7 @@ Public Class frmEditor
                 Return
             End If
 
-            mSaveToFile.HPS_Corinth_Format(mS)
+            mSaveToFile.HPS_Corinth_Format(sPath)
 
         Catch ex As Exception
             MsgBox("Error in LoadMapFile: " & ex.Message, MsgBoxStyle.Critical)
@@ -531,13 +507,10 @@ Public Class frmEditor
         System.Windows.Forms.Help.ShowHelp(Me, hp1.HelpNamespace)
     End Sub
     Private Sub mnuFileNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileNew.Click
-        Dim mI As Integer
         If Not CreateNewMap() Then Return
-        mI = mMap.Cols
-        hsBar.Maximum = mI
+        hsBar.Maximum = mMap.Cols
         hsBar.Value = hsBar.Minimum
-        mI = mMap.Rows
-        vsBar.Maximum = mI
+        vsBar.Maximum = mMap.Rows
         vsBar.Value = vsBar.Minimum
     End Sub
     Private Sub mnuFileClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileClose.Click
@@ -558,8 +531,6 @@ Public Class frmEditor
     End Sub
     Private Sub mnuToolsResize_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuToolsResize.Click
         Dim dNewMap As dfrmResize
-        Dim sMess As String
-        Dim mI As Integer
         Try
             If Not mMap.ValidMap Then
                 MsgBox("There must be a valid map loaded to use this function!", MsgBoxStyle.OkOnly, "Map Editor")
@@ -569,17 +540,9 @@ Public Class frmEditor
             dNewMap = New dfrmResize
             dNewMap.ShowDialog()
 
-            If dNewMap.DialogResult = Windows.Forms.DialogResult.OK Then
-                sMess = "Okay"
-            Else
-                sMess = "Canceled"
-            End If
-
             ' The scroll bar limits are refreshed whether the dialog returned OK or Cancel.
-            mI = mMap.Cols
-            hsBar.Maximum = mI
-            mI = mMap.Rows
-            vsBar.Maximum = mI
+            hsBar.Maximum = mMap.Cols
+            vsBar.Maximum = mMap.Rows
             DisplayMapStatus()
             dNewMap.Dispose()
             dNewMap = Nothing
@@ -610,11 +573,7 @@ Public Class frmEditor
     Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click
 
         Try
-            Dim oDialog As frmAbout
-
-            oDialog = frmAbout
-            oDialog.ShowDialog()
-            oDialog = Nothing
+            frmAbout.ShowDialog()
         Catch ex As Exception
             MsgBox("About Command Failed: " & ex.Message, MsgBoxStyle.Exclamation, "Map Editor")
         End Try
@@ -625,10 +584,7 @@ Public Class frmEditor
     Private Sub mnuToolsRightClick_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuToolsRightClick.Click
 
         Try
-            Dim oDialog As dfrmRightKey
-
-            oDialog = dfrmRightKey
-            oDialog.ShowDialog()
+            dfrmRightKey.ShowDialog()
         Catch ex As Exception
             MsgBox("Dialog for Right Click Failed: " & ex.Message, MsgBoxStyle.Exclamation, "Map Editor")
         End Try
@@ -638,8 +594,6 @@ Public Class frmEditor
 
     Private Function CreateNewMap() As Boolean
         Dim dNewMap As dfrmNewMap
-        Dim sMess As String
-        Dim mI As Integer
 
         ' Declining the prompt leaves the current map and the scroll bars untouched, and returns
         ' False so the callers keep the view where it is.
@@ -651,17 +605,9 @@ Public Class frmEditor
         dNewMap = New dfrmNewMap
         dNewMap.ShowDialog()
 
-        If dNewMap.DialogResult = Windows.Forms.DialogResult.OK Then
-            sMess = "Okay"
-        Else
-            sMess = "Canceled"
-        End If
-
         ' The scroll bar limits are refreshed whatever the dialog result was.
-        mI = mMap.Cols
-        hsBar.Maximum = mI
-        mI = mMap.Rows
-        vsBar.Maximum = mI
+        hsBar.Maximum = mMap.Cols
+        vsBar.Maximum = mMap.Rows
         dNewMap.Dispose()
         dNewMap = Nothing
         DisplayMapStatus()
@@ -743,19 +689,12 @@ Public Class frmEditor
     Private Sub GoToLocation()
 
         Try
-            Dim sMess As String
             Dim dGoTo As dfrmGoTo
 
             ' Returns without a message when no map is loaded.
             If Not mMap.ValidMap Then Return
             dGoTo = New dfrmGoTo
             dGoTo.ShowDialog()
-
-            If dGoTo.DialogResult = Windows.Forms.DialogResult.OK Then
-                sMess = "Okay"
-            Else
-                sMess = "Canceled"
-            End If
             dGoTo.Dispose()
 
         Catch ex As Exception
