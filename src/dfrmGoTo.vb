@@ -76,7 +76,7 @@ Public Class dfrmGoTo
         Try
             ValidateEntries = False
             Dim bValid As Boolean = True
-            Dim lCol As Integer, lRow As Integer, lConvert As Integer
+            Dim lConvert As Integer
             Dim sMessages As String = "", sEntry As String
 
             Me.lblMessages.Text = ""
@@ -88,7 +88,6 @@ Public Class dfrmGoTo
             ' exception lands in the Catch below.
             If IsNumeric(sEntry) = True Then
                 lConvert = Convert.ToInt32(sEntry)
-                lCol = lConvert
                 ' Accepted range is 0 to Cols - 1, e.g. Cols = 40 allows 0 to 39.
                 If (lConvert < 0) Or (lConvert >= frmEditor.mMap.Cols) Then
                     sMessages = sMessages & "Column entry is out of range, please re-enter." & vbNewLine
@@ -106,7 +105,6 @@ Public Class dfrmGoTo
             Me.txtRow.ForeColor = Color.Black
             If IsNumeric(sEntry) = True Then
                 lConvert = Convert.ToInt32(sEntry)
-                lRow = lConvert
                 If (lConvert < 0) Or (lConvert >= frmEditor.mMap.Rows) Then
                     sMessages = sMessages & "Row entry is out of range, please re-enter." & vbNewLine
                     Me.txtRow.ForeColor = Color.Red

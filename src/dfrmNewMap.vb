@@ -28,7 +28,7 @@ Public Class dfrmNewMap
     ''' </summary>
     Private Function ValidateEntries() As Boolean
 
-        Dim mColumns As Integer, mRows As Integer, mOrientation As Integer
+        Dim mOrientation As Integer
         Dim mBase_Height As Integer, mLevel_Height As Integer, i As Integer, myString As String
         Dim mDefaultTerrain As Integer
 
@@ -42,7 +42,6 @@ Public Class dfrmNewMap
         ' loses its red.
         txtColumns.ForeColor = System.Drawing.Color.Black
         If Integer.TryParse(myString, i) = True Then
-            mColumns = i
             If i < 1 Or i > 10000 Then                  'Column Entry out of range
                 myMessages = myMessages + "Column entry is out of range, please re-enter." + vbNewLine
                 txtColumns.ForeColor = System.Drawing.Color.Red
@@ -58,7 +57,6 @@ Public Class dfrmNewMap
         myString = txtRows.Text
         txtRows.ForeColor = System.Drawing.Color.Black
         If Integer.TryParse(myString, i) = True Then
-            mRows = i
             If i < 1 Or i > 10000 Then                  'Row Entry out of range
                 myMessages = myMessages + "Row entry is out of range, please re-enter." + vbNewLine
                 txtRows.ForeColor = System.Drawing.Color.Red

@@ -34,9 +34,7 @@ Partial Public Class dfrmResize
             ' "99999999999" pass IsNumeric but make Convert.ToInt32 throw.
             ValidateEntries = False
             Dim isValid As Boolean = True
-            Dim Sentry As String
-            Dim ReCols As Integer
-            Dim ReRows As Integer
+            Dim sEntry As String
             Dim OrgCol As Integer
             Dim OrgRow As Integer
             Dim intValue As Int32
@@ -45,12 +43,11 @@ Partial Public Class dfrmResize
             ' Every field is checked even after one fails, so all problems are listed together.
             errString = ""
 
-            Sentry = txtColumns.Text
+            sEntry = txtColumns.Text
             ' Reset to black first so a field corrected since the last try loses its red mark.
             txtColumns.ForeColor = Color.Black
-            If IsNumeric(Sentry) Then
-                intValue = Convert.ToInt32(Sentry)
-                ReCols = intValue
+            If IsNumeric(sEntry) Then
+                intValue = Convert.ToInt32(sEntry)
                 If intValue < 1 Or intValue > 10000 Then
                     errString &= "Resize Column entry is out of range, please re-enter." & vbCrLf
                     txtColumns.ForeColor = Color.Red
@@ -63,11 +60,10 @@ Partial Public Class dfrmResize
                 isValid = False
             End If
 
-            Sentry = txtRows.Text
+            sEntry = txtRows.Text
             txtRows.ForeColor = Color.Black
-            If IsNumeric(Sentry) Then
-                intValue = Convert.ToInt32(Sentry)
-                ReRows = intValue
+            If IsNumeric(sEntry) Then
+                intValue = Convert.ToInt32(sEntry)
                 If intValue < 1 Or intValue > 10000 Then
                     errString &= "Resize Row entry is out of range, please re-enter." & vbCrLf
                     txtRows.ForeColor = Color.Red
@@ -80,10 +76,10 @@ Partial Public Class dfrmResize
                 isValid = False
             End If
 
-            Sentry = txtOrgCol.Text
+            sEntry = txtOrgCol.Text
             txtOrgCol.ForeColor = Color.Black
-            If IsNumeric(Sentry) Then
-                OrgCol = Convert.ToInt32(Sentry)
+            If IsNumeric(sEntry) Then
+                OrgCol = Convert.ToInt32(sEntry)
                 If OrgCol < -1000 Or OrgCol > 1000 Then
                     errString &= "Origin Column entry is out of range, please re-enter." & vbCrLf
                     txtOrgCol.ForeColor = Color.Red
@@ -96,10 +92,10 @@ Partial Public Class dfrmResize
                 isValid = False
             End If
 
-            Sentry = txtOrgRow.Text
+            sEntry = txtOrgRow.Text
             txtOrgRow.ForeColor = Color.Black
-            If IsNumeric(Sentry) Then
-                OrgRow = Convert.ToInt32(Sentry)
+            If IsNumeric(sEntry) Then
+                OrgRow = Convert.ToInt32(sEntry)
                 If OrgRow < -1000 Or OrgRow > 1000 Then
                     errString &= "Origin Row entry is out of range, please re-enter." & vbCrLf
                     txtOrgRow.ForeColor = Color.Red

@@ -34,8 +34,7 @@ Public Class dfrmRightKey
     End Sub
 
     Private Function ValidateEntries() As Boolean
-        Dim bolToReturn As Boolean = True
-        Return bolToReturn
+        Return True
     End Function
 
     Private Function SetRightKey() As Boolean
