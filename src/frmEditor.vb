@@ -169,10 +169,6 @@ Public Class frmEditor
     ''' </summary>
     Private Sub MainLoop()
         Dim mIntCount As Integer
-        Dim vAxis1 As TV_3DVECTOR
-        vAxis1.x = -10
-        vAxis1.y = 0
-        vAxis1.z = 0
 
         bLoop = True
         bDisplayHexData = False
